@@ -1,0 +1,429 @@
+#Region " Imports "
+
+Imports System
+Imports System.Xml
+Imports System.Data
+Imports System.Collections
+Imports System.Data.Common
+Imports System.Text
+Imports DevExpress.XtraReports.UI
+Imports Fennoren.Web.Help
+Imports Fennoren.Web.Util4BillPrint
+
+Imports System.IO
+#End Region
+
+#Region " Class CyvoLor "
+
+
+''' <summary>
+''' Bill printer for the CyvoLor layout. The caller sets the transaction properties before calling
+''' CreatePrint.
+''' </summary>
+Public Class CyvoLor
+
+    Implements Shopaid.Interfaces.IBillPrint
+
+#Region " Variables and declarations "
+
+    Private Print_StoreCode As Integer
+    Private Print_TerminalNumber As Integer
+    Private Print_TransactionDate As Date
+    Private Print_TransactionNumber As Integer
+    Private Print_TransactionSeries As String
+    Private Print_Type As String
+    Private Print_FilePath As String
+    Private Print_Mode As String
+
+    Private Print_ImagePath As String
+
+#End Region
+
+    ''' <summary>
+    ''' Builds and returns a CyvoLorPrint report for the bill identified by store, date, series and
+    ''' number. Any failure is rethrown as an ApplicationException carrying the step flag.
+    ''' </summary>
+    Public Function CreatePrint() As Object Implements Shopaid.Interfaces.IBillPrint.CreatePrint
+        Dim drTempRow As DataRow
+        Dim drTempNewRow As DataRow
+        Dim dblTmp As Double
+        Dim AddNewRow As DataRow
+        Dim ln As XmlNode = Nothing
+        Dim loopRowCount As Integer
+        Dim bIsDiscount As XmlNode
+
+        Dim BillHeaderNode As XmlNode = Nothing
+        Dim connection As DbConnection = Nothing
+        Dim objParameters As Hashtable = Nothing
+
+        Dim GetAllStoreDetails As String = ""
+        Dim flag As String = ""
+
+        Dim xdHeader As XmlDocument = Nothing
+        Dim xdDetail As XmlDocument = Nothing
+        Dim xdStores As XmlDocument = Nothing
+        Dim strSql4Header As String
+        Dim strSql4Detail As String
+        Dim strSql4Structure As String = ""
+        Dim dsDetails As DataSet = Nothing
+        Dim SR As StringReader = Nothing
+        Dim xdPayment As XmlDocument = Nothing
+        Dim Precision As String = ""
+        Dim report As CyvoLorPrint = Nothing
+
+
+        Dim rowloop As Integer = 0
+        Dim intBreakRowCount As Integer = 14
+        Dim intMaxRowCount As Integer = 35
+
+        GetAllStoreDetails = ""
+        strSql4Header = ""
+        strSql4Detail = ""
+        Precision = ""
+
+        Try
+            objParameters = New Hashtable
+            ' flag marks the step reached and is appended to the error message in the Catch block
+            ' to show where a failure happened.
+            flag = "1"
+            connection = Helper.GetConnection
+
+            If connection.State <> ConnectionState.Open Then
+                connection.Open()
+            End If
+            Trace.Write("Connection Open")
+
+            objParameters.Add("BDate", Print_TransactionDate)
+            objParameters.Add("BSeries", Print_TransactionSeries)
+            objParameters.Add("BNumber", Print_TransactionNumber)
+            objParameters.Add("SCode", Print_StoreCode)
+
+            strSql4Header = BillPrintHelper.GetBillCopyHeader4Print(connection, objParameters, 2)
+            strSql4Detail = BillPrintHelper.GetBillCopyDetail4Print(connection, objParameters, 2)
+            strSql4Structure = BillPrintHelper.GetBillCopyPaymentXML(connection, objParameters, 2)
+
+            Precision = Helper.GetPrecision4Reports()
+
+
+            flag = "2"
+            ' Any helper result without "<BillInfo>" is taken as an error text and rethrown with
+            ' the procedure name.
+            If strSql4Header.Contains("<BillInfo>") Then
+                xdHeader = New XmlDocument
+                ' No resolver is set, so external references in the returned XML are not fetched.
+                xdHeader.XmlResolver = Nothing
+                xdHeader.LoadXml(strSql4Header)
+            Else
+                Throw New ApplicationException(strSql4Header & " - ssp_BillCopyHeader4Print")
+            End If
+            Trace.Write("Header")
+
+            If strSql4Detail.Contains("<BillInfo>") Then
+                xdDetail = New XmlDocument
+                xdDetail.XmlResolver = Nothing
+                xdDetail.LoadXml(strSql4Detail)
+            Else
+                Throw New ApplicationException(strSql4Header & " - ssp_BillCopyDetail4Print")
+            End If
+            Trace.Write("Detail")
+            ' An Integer compared to Nothing is compared to 0. A zero store code skips the store
+            ' lookup.
+            If Not Print_StoreCode = Nothing Then
+                GetAllStoreDetails = BillPrintHelper.GetResult4StoredProcedure("ssp_GetStoreDetails4PrintOut", Print_StoreCode)
+
+
+                If GetAllStoreDetails.Contains("<StoreDetails>") Then
+
+                    xdStores = New XmlDocument
+                    xdStores.XmlResolver = Nothing
+                    xdStores.LoadXml(GetAllStoreDetails)
+
+                Else
+                    Throw New ApplicationException(strSql4Header & " - " & "ssp_GetStoreDetails4PrintOut")
+                End If
+
+
+            End If
+
+            xdPayment = New XmlDocument
+            xdPayment.XmlResolver = Nothing
+            xdPayment.LoadXml(strSql4Structure)
+
+
+            flag = "4"
+
+            ln = xdStores.DocumentElement.SelectSingleNode("//StoreDetails/Store")
+
+            BillHeaderNode = xdHeader.DocumentElement.SelectSingleNode("//BillInfo/BillHeader")
+
+            Trace.Write("BillHeaderNode")
+
+            ' The detail XML is read again into a DataSet so its first table can be padded and
+            ' bound to the report.
+            SR = New StringReader(strSql4Detail)
+            dsDetails = New DataSet("Product")
+
+
+            dsDetails.ReadXml(SR)
+
+            Trace.Write("StringReader")
+
+            flag = "6"
+
+            Dim sbStoreAddress As New StringBuilder
+            sbStoreAddress.Append(ln.Attributes("StoreName").Value & vbNewLine)
+            If Not (ln.Attributes("Address1").Value = "") Then
+                sbStoreAddress.Append(ln.Attributes("Address1").Value & ",")
+            End If
+            If Not (ln.Attributes("Address2").Value = "") Then
+                sbStoreAddress.Append(ln.Attributes("Address2").Value & "," & vbNewLine)
+            End If
+
+            If Not (ln.Attributes("Address3").Value = "") Then
+                sbStoreAddress.Append(ln.Attributes("Address3").Value & vbNewLine)
+            End If
+
+            ' The pincode is appended to the city only when both are present. Otherwise only the
+            ' city is printed.
+            If (ln.Attributes("CityName").Value <> "") And (ln.Attributes("Pincode").Value) <> "" Then
+                sbStoreAddress.Append(ln.Attributes("CityName").Value & " - " & ln.Attributes("Pincode").Value & "." & vbNewLine)
+            Else
+                sbStoreAddress.Append(ln.Attributes("CityName").Value & "." & vbNewLine)
+            End If
+            If Not (ln.Attributes("LandLine").Value = "") Then
+                sbStoreAddress.Append("T " & ln.Attributes("LandLine").Value & vbNewLine)
+            End If
+            If Not (ln.Attributes("Fax").Value = "") Then
+                sbStoreAddress.Append("F " & ln.Attributes("Fax").Value)
+            End If
+
+            report = New CyvoLorPrint
+
+            CType(report, CyvoLorPrint).lblStore.Text = sbStoreAddress.ToString
+            CType(report, CyvoLorPrint).lblCustomer.Text = BillHeaderNode.Attributes("CustomerName").Value
+            ' Series and number are joined with no separator. For example, "A" and 123 give
+            ' "A123".
+            CType(report, CyvoLorPrint).lblInvoiceNo.Text = Print_TransactionSeries & Print_TransactionNumber.ToString
+            ' Falls back to SalesManDetails with its label prefix removed when SalesmanName is
+            ' empty.
+            If BillHeaderNode.Attributes("SalesmanName").Value = "" Then
+                CType(report, CyvoLorPrint).lblSalesman.Text = BillHeaderNode.Attributes("SalesManDetails").Value.Replace("Salesman Details : ", "")
+            Else
+                CType(report, CyvoLorPrint).lblSalesman.Text = BillHeaderNode.Attributes("SalesmanName").Value
+            End If
+
+
+            CType(report, CyvoLorPrint).lblBillTime.Text = BillHeaderNode.Attributes("BillDate").Value & " " & BillHeaderNode.Attributes("BillTime").Value
+
+            dblTmp = 0
+
+            'Modify the discount amount
+            Dim rc4loop As Integer = dsDetails.Tables(0).Rows.Count
+            ' Sums the line discounts into dblTmp for the overall-discount line. Each net amount
+            ' is recomputed as quantity * price - line discount, stored as a two-decimal string.
+            ' For example, 2 x 150 with a discount of 30 gives "270.00".
+            For Each drTempRow In dsDetails.Tables(0).Rows
+                dblTmp = dblTmp + CDbl(drTempRow("PDiscountAmt"))
+                drTempRow("TransactionAmount") = ((CDbl(drTempRow("Quantity")) * CDbl(drTempRow("Price")) - CDbl(drTempRow("PDiscountAmt")))).ToString("0.00")
+            Next
+
+
+            ' Pads the item table to a 14-row block and puts the overall-discount line in the last
+            ' padded row. The number of padding rows is 14 - (items Mod 14) - 1. For example, 20
+            ' items give 20 Mod 14 = 6, so 7 rows are added and the table ends at 27 rows. With 5
+            ' items, 8 rows are added.
+            If intBreakRowCount > (rc4loop Mod intBreakRowCount - 1) Then
+                For loopRowCount = 1 To intBreakRowCount - (rc4loop Mod intBreakRowCount) - 1
+                    drTempNewRow = dsDetails.Tables(0).NewRow
+                    If loopRowCount = intBreakRowCount - (rc4loop Mod intBreakRowCount) - 1 Then
+                        drTempNewRow("BatchDescription") = "Overall Discount"
+                        drTempNewRow("PDiscountPer") = CDbl(BillHeaderNode.Attributes("DiscountPercentage").Value).ToString & "%"
+                        ' The header DiscountAmount includes the line discounts, so the overall
+                        ' line shows only the remainder. For example, a header discount of 100
+                        ' with line discounts totalling 30 prints "70.00".
+                        drTempNewRow("TransactionAmount") = (CDbl(BillHeaderNode.Attributes("DiscountAmount").Value) - dblTmp).ToString("0.00")
+                    End If
+                    dsDetails.Tables(0).Rows.Add(drTempNewRow)
+                Next
+            Else
+                AddNewRow = dsDetails.Tables(0).NewRow
+                AddNewRow("BatchDescription") = "Overall Discount"
+                AddNewRow("PDiscountPer") = CDbl(BillHeaderNode.Attributes("DiscountPercentage").Value).ToString & "%"
+                AddNewRow("TransactionAmount") = (CDbl(BillHeaderNode.Attributes("DiscountAmount").Value) - dblTmp).ToString("0.00")
+                dsDetails.Tables(0).Rows.Add(AddNewRow)
+            End If
+
+            CType(report, CyvoLorPrint).DataSource = dsDetails
+            CType(report, CyvoLorPrint).DataMember = "Product"
+
+            CType(report, CyvoLorPrint).cellItemCode.DataBindings.Add("Text", dsDetails, "Product.AlternateProductCodes")
+            CType(report, CyvoLorPrint).cellDescription.DataBindings.Add("Text", dsDetails, "Product.ProductName")
+            CType(report, CyvoLorPrint).cellSerialNo.DataBindings.Add("Text", dsDetails, "Product.BatchDescription", Precision)
+            CType(report, CyvoLorPrint).cellQty.DataBindings.Add("Text", dsDetails, "Product.Quantity")
+            CType(report, CyvoLorPrint).cellUnitPrice.DataBindings.Add("Text", dsDetails, "Product.Price", Precision)
+            CType(report, CyvoLorPrint).cellDisPer.DataBindings.Add("Text", dsDetails, "Product.PDiscountPer", Precision)
+            CType(report, CyvoLorPrint).cellNetPrice.DataBindings.Add("Text", dsDetails, "Product.TransactionAmount", Precision)
+
+
+            CType(report, CyvoLorPrint).lblCurrency.Text = ln.Attributes("ShortDescription").Value
+
+            CType(report, CyvoLorPrint).lblTotalAmt.Text = BillHeaderNode.Attributes("BillAmount").Value
+
+            CType(report, CyvoLorPrint).lblFooter1.Text = Helper.GetOptionValue4ParamKey("BillHeaderFooter1", Print_StoreCode, connection, Nothing)
+            CType(report, CyvoLorPrint).lblFooter2.Text = Helper.GetOptionValue4ParamKey("BillHeaderFooter2", Print_StoreCode, connection, Nothing)
+            ' Empty footers are hidden rather than printed blank.
+            If CType(report, CyvoLorPrint).lblFooter1.Text = "" Then
+                CType(report, CyvoLorPrint).lblFooter1.Visible = False
+            End If
+            If CType(report, CyvoLorPrint).lblFooter2.Text = "" Then
+                CType(report, CyvoLorPrint).lblFooter2.Visible = False
+            End If
+            ' A store-specific terms file takes priority over the shared Terms.rtf. If neither
+            ' exists, the terms label is left as designed.
+            If File.Exists(System.Web.HttpContext.Current.Server.MapPath("/shopaid/billpages/bills/Terms/" & Print_StoreCode & ".rtf")) Then
+                CType(report, CyvoLorPrint).lblTerms.LoadFile(System.Web.HttpContext.Current.Server.MapPath("/shopaid/billpages/bills/Terms/" & Print_StoreCode & ".rtf"))
+            ElseIf File.Exists(System.Web.HttpContext.Current.Server.MapPath("/shopaid/billpages/bills/Terms/" & "Terms.rtf")) Then
+                CType(report, CyvoLorPrint).lblTerms.LoadFile(System.Web.HttpContext.Current.Server.MapPath("/shopaid/billpages/bills/Terms/" & "Terms.rtf"))
+            End If
+
+            Dim sbPaymentModes As New StringBuilder
+            Dim bZeroCrossCheck As Boolean = True
+            For Each bIsDiscount In xdPayment.DocumentElement.SelectNodes("//PaymentDetails/Payments")
+                ' Only payments with IsDiscount "0" are listed. Discount-type entries are left out
+                ' of the payment line.
+                If bIsDiscount.Attributes("IsDiscount").Value.ToString = "0" Then
+                    ' Credit card entries also show the card type and reference.
+                    If bIsDiscount.Attributes("PaymentMode").Value = "CreditCard" Then
+                        sbPaymentModes.Append(bIsDiscount.Attributes("PaymentMode").Value & "(" & bIsDiscount.Attributes("ModeType").Value & " : " & bIsDiscount.Attributes("ModeReference").Value & ") : " & bIsDiscount.Attributes("Amount").Value & ", ")
+                    Else
+                        sbPaymentModes.Append(bIsDiscount.Attributes("PaymentMode").Value & " : " & bIsDiscount.Attributes("Amount").Value & ", ")
+                    End If
+                End If
+            Next
+            ' Both attributes are checked before use so a missing field reports its name rather
+            ' than failing on a null node.
+            If BillHeaderNode.Attributes("AmountTendered") Is Nothing Then
+                Throw New ApplicationException("Field AmountTendered was not received")
+            End If
+            If BillHeaderNode.Attributes("BalancePaid") Is Nothing Then
+                Throw New ApplicationException("Field BalancePaid was not received")
+            End If
+            ' When an amount was tendered, the Balance entry is appended last without a separator,
+            ' so no trimming is needed.
+            If Not CDbl(BillHeaderNode.Attributes("AmountTendered").Value) = 0 Then
+                sbPaymentModes.Append("Amount Received : " & BillHeaderNode.Attributes("AmountTendered").Value & ", ")
+                sbPaymentModes.Append("Balance : " & BillHeaderNode.Attributes("BalancePaid").Value)
+                CType(report, CyvoLorPrint).lblPaymentModes.Text = sbPaymentModes.ToString
+            Else
+                ' Nothing was tendered, so the trailing ", " left by the last payment entry is cut
+                ' off.
+                CType(report, CyvoLorPrint).lblPaymentModes.Text = Left(sbPaymentModes.ToString, sbPaymentModes.ToString.Length - 2)
+            End If
+            ' A bill copy always gets BillHeaderMessage1 as its watermark. A cancelled bill gets
+            ' one only when the ShowWaterMark option equals 1.
+            If Print_Type = "BillCopy" Then
+                CType(report, CyvoLorPrint).Watermark.Text = Helper.GetOptionValue4ParamKey("BillHeaderMessage1", Print_StoreCode, connection, Nothing)
+            ElseIf Print_Type = "BillCancel" AndAlso Helper.GetOptionValue4ParamKey("ShowWaterMark", Print_StoreCode, connection, Nothing) = 1 Then
+                CType(report, CyvoLorPrint).Watermark.Text = Helper.GetOptionValue4ParamKey("WaterMarkText", Print_StoreCode, connection, Nothing)
+            Else
+                CType(report, CyvoLorPrint).Watermark.Text = ""
+            End If
+
+            CType(report, CyvoLorPrint).Watermark.TextDirection = DevExpress.XtraPrinting.Drawing.DirectionMode.ForwardDiagonal
+            ' Scales the watermark font to the text length so longer text gets a smaller font. For
+            ' example, 10 characters give size 100. An empty text divides by 1 instead of 0.
+            CType(report, CyvoLorPrint).Watermark.Font = New System.Drawing.Font(CType(report, CyvoLorPrint).Watermark.Font.FontFamily, 1000 / IIf(CType(report, CyvoLorPrint).Watermark.Text.Length = 0, 1, CType(report, CyvoLorPrint).Watermark.Text.Length))
+            CType(report, CyvoLorPrint).Watermark.ForeColor = System.Drawing.Color.LightGray
+            CType(report, CyvoLorPrint).Watermark.TextTransparency = 130
+            CType(report, CyvoLorPrint).Watermark.ShowBehind = True
+            CType(report, CyvoLorPrint).Watermark.PageRange = ""
+        Catch ex As Exception
+            Throw New ApplicationException(Helper.FormatErrorMessage(ex, ErrorMsgFormat.Detailed) & "   " & flag)
+        Finally
+            ' The connection is closed whether or not the report was built.
+            If Not connection Is Nothing Then
+                connection.Close()
+            End If
+        End Try
+
+        Return report
+    End Function
+
+    Public Property StoreCode() As Integer Implements Shopaid.Interfaces.IBillPrint.StoreCode
+        Get
+            Return (Print_StoreCode)
+        End Get
+        Set(ByVal Value As Integer)
+            Print_StoreCode = Value
+        End Set
+    End Property
+
+    Public Property TerminalNumber() As Integer Implements Shopaid.Interfaces.IBillPrint.TerminalNumber
+        Get
+            Return (Print_TerminalNumber)
+        End Get
+        Set(ByVal Value As Integer)
+            Print_TerminalNumber = Value
+        End Set
+    End Property
+
+    Public Property TransactionDate() As Date Implements Shopaid.Interfaces.IBillPrint.TransactionDate
+        Get
+            Return (Print_TransactionDate)
+        End Get
+        Set(ByVal Value As Date)
+            Print_TransactionDate = Value
+        End Set
+    End Property
+
+    Public Property TransactionNumber() As Integer Implements Shopaid.Interfaces.IBillPrint.TransactionNumber
+        Get
+            Return (Print_TransactionNumber)
+        End Get
+        Set(ByVal Value As Integer)
+            Print_TransactionNumber = Value
+        End Set
+    End Property
+
+    Public Property TransactionSeries() As String Implements Shopaid.Interfaces.IBillPrint.TransactionSeries
+        Get
+            Return (Print_TransactionSeries)
+        End Get
+        Set(ByVal Value As String)
+            Print_TransactionSeries = Value
+        End Set
+    End Property
+    Public Property Type() As String Implements Shopaid.Interfaces.IBillPrint.Type
+        Get
+            Return (Print_Type)
+        End Get
+        Set(ByVal Value As String)
+            Print_Type = Value
+        End Set
+    End Property
+
+    Public Property FilePath() As String Implements Shopaid.Interfaces.IBillPrint.FilePath
+        Get
+            Return (Print_FilePath)
+        End Get
+        Set(ByVal Value As String)
+            Print_FilePath = Value
+        End Set
+    End Property
+
+    Public Property Mode() As String Implements Shopaid.Interfaces.IBillPrint.Mode
+        Get
+            Return (Print_Mode)
+        End Get
+        Set(ByVal Value As String)
+            Print_Mode = Value
+        End Set
+    End Property
+
+    Public Sub New()
+
+    End Sub
+
+End Class
+
+#End Region
