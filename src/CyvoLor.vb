@@ -123,7 +123,7 @@ Public Class CyvoLor
                 xdDetail.XmlResolver = Nothing
                 xdDetail.LoadXml(strSql4Detail)
             Else
-                Throw New ApplicationException(strSql4Header & " - ssp_BillCopyDetail4Print")
+                Throw New ApplicationException(strSql4Detail & " - ssp_BillCopyDetail4Print")
             End If
             Trace.Write("Detail")
             ' An Integer compared to Nothing is compared to 0. A zero store code skips the store
@@ -139,7 +139,7 @@ Public Class CyvoLor
                     xdStores.LoadXml(GetAllStoreDetails)
 
                 Else
-                    Throw New ApplicationException(strSql4Header & " - " & "ssp_GetStoreDetails4PrintOut")
+                    Throw New ApplicationException(GetAllStoreDetails & " - " & "ssp_GetStoreDetails4PrintOut")
                 End If
 
 
@@ -231,8 +231,8 @@ Public Class CyvoLor
             ' Pads the item table to a 14-row block and puts the overall-discount line in the last
             ' padded row. The number of padding rows is 14 - (items Mod 14) - 1. For example, 20
             ' items give 20 Mod 14 = 6, so 7 rows are added and the table ends at 27 rows. With 5
-            ' items, 8 rows are added.
-            If intBreakRowCount > (rc4loop Mod intBreakRowCount - 1) Then
+            ' items, 8 rows are added. With 13 items no row is padded, so the line is added alone.
+            If intBreakRowCount > (rc4loop Mod intBreakRowCount) + 1 Then
                 For loopRowCount = 1 To intBreakRowCount - (rc4loop Mod intBreakRowCount) - 1
                     drTempNewRow = dsDetails.Tables(0).NewRow
                     If loopRowCount = intBreakRowCount - (rc4loop Mod intBreakRowCount) - 1 Then

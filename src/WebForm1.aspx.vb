@@ -14,7 +14,7 @@ Partial Public Class WebForm1
             u4b.TransactionSeries = "SC"
             ' An empty path maps to this page's physical folder.
             u4b.FilePath = Server.MapPath("")
-            u4b.Type = "Copy"
+            u4b.Type = "BillCopy"
 
             Dim rpt As Object = u4b.CreatePrint()
 
