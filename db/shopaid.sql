@@ -92,7 +92,8 @@ BEGIN
     RETURN result;
 END $$;
 
--- <BillInfo> with one <Product .../> per bill line.
+-- <BillInfo> with one <Product .../> per bill line; its TransactionAmount is before the line
+-- discount, which the bill formats take off.
 CREATE OR REPLACE FUNCTION ssp_BillCopyDetail4Print(p_date date, p_series text, p_number integer, p_store integer)
 RETURNS xml LANGUAGE plpgsql AS $$
 DECLARE result xml;
@@ -101,7 +102,7 @@ BEGIN
                l.product_code AS "AlternateProductCodes", l.product_name AS "ProductName",
                l.batch_description AS "BatchDescription", l.quantity AS "Quantity", l.price AS "Price",
                l.discount_amount AS "PDiscountAmt", l.discount_percentage AS "PDiscountPer",
-               l.quantity * l.price - l.discount_amount AS "TransactionAmount")) ORDER BY l.line_number))
+               l.quantity * l.price AS "TransactionAmount")) ORDER BY l.line_number))
       INTO result
       FROM bill_lines l
      WHERE l.bill_date = p_date AND l.bill_series = p_series AND l.bill_number = p_number AND l.store_code = p_store
