@@ -1,0 +1,19 @@
+# Sourced by start.sh and test.sh: installs what is missing, starts PostgreSQL, loads the
+# schema with its sample data (db/shopaid.sql) and builds the given projects.
+set -euo pipefail
+cd "$(dirname "${BASH_SOURCE[0]}")/.."
+root=$(pwd)
+as_root() { if [ "$(id -u)" = 0 ]; then "$@"; else sudo "$@"; fi; }
+
+# Debian packages: Mono for the program, the rest as the caller names them.
+packages="mono-complete libgdiplus postgresql $*"
+if ! dpkg -s $packages >/dev/null 2>&1; then
+    as_root apt-get update
+    as_root env DEBIAN_FRONTEND=noninteractive apt-get install -y $packages
+fi
+
+as_root service postgresql start
+pg() { as_root su postgres -c "psql -v ON_ERROR_STOP=1 -tAc \"$1\""; }
+[ "$(pg "SELECT 1 FROM pg_roles WHERE rolname = 'shopaid'")" = 1 ] || pg "CREATE ROLE shopaid LOGIN PASSWORD 'shopaid'"
+[ "$(pg "SELECT 1 FROM pg_database WHERE datname = 'shopaid'")" = 1 ] || pg "CREATE DATABASE shopaid OWNER shopaid"
+PGPASSWORD=shopaid PGOPTIONS=--client-min-messages=warning psql -q -h localhost -U shopaid -d shopaid -v ON_ERROR_STOP=1 -f db/shopaid.sql
