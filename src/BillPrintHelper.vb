@@ -6,7 +6,8 @@ Namespace Global.Fennoren.Web.Util4BillPrint
 
     ''' <summary>
     ''' Calls the database functions that return a bill's parts as XML text. On a database error
-    ''' each returns the error's message instead, which the bill formats report.
+    ''' each returns the error's message instead, which the bill formats report. The third
+    ''' argument is taken as the callers pass it; nothing shows what it selects.
     ''' </summary>
     Public Class BillPrintHelper
 
