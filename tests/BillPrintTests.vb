@@ -111,7 +111,7 @@ Public Class BillPrintTests
 
     <Fact>
     Public Sub StoreTermsComeBeforeSharedTerms()
-        Dim folder = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(Runner).Assembly.Location), "..", "..", "..", "..", "src", "billpages", "bills", "Terms"))
+        Dim folder = Path.Combine(Runner.Src, "billpages", "bills", "Terms")
         Directory.CreateDirectory(folder)
         Try
             File.WriteAllText(Path.Combine(folder, "Terms.rtf"), "{\rtf1\ansi Shared terms\par}")

@@ -21,14 +21,16 @@ Public Class Runner
         End Get
     End Property
 
+    ''' <summary>The application folder, src/, seen from tests/bin/Debug/net48.</summary>
+    Public Shared ReadOnly Src As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(Runner).Assembly.Location), "..", "..", "..", "..", "src"))
+
     ' The application's bin must hold this assembly for the host to create the runner there.
     Private Shared Function Host() As Runner
         Dim assemblyPath As String = GetType(Runner).Assembly.Location
-        Dim src As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(assemblyPath), "..", "..", "..", "..", "src"))
-        Dim copy As String = Path.Combine(src, "bin", Path.GetFileName(assemblyPath))
+        Dim copy As String = Path.Combine(Src, "bin", Path.GetFileName(assemblyPath))
         File.Copy(assemblyPath, copy, True)
         AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() File.Delete(copy)
-        Return CType(ApplicationHost.CreateApplicationHost(GetType(Runner), "/shopaid", src), Runner)
+        Return CType(ApplicationHost.CreateApplicationHost(GetType(Runner), "/shopaid", Src), Runner)
     End Function
 
     ''' <summary>WebForm1.aspx as the ASP.NET runtime renders it.</summary>
