@@ -12,7 +12,13 @@ if ! dpkg -s $packages >/dev/null 2>&1; then
     as_root env DEBIAN_FRONTEND=noninteractive apt-get install -y $packages
 fi
 
-as_root service postgresql start
+# A socket lock left by a server that is gone stops a new one when its PID is now another
+# process's, so it goes before the start.
+lock=/var/run/postgresql/.s.PGSQL.5432.lock
+if ! pg_isready -q; then
+    [ -f $lock ] && ! ps -p "$(as_root head -1 $lock)" -o comm= | grep -q postgres && as_root rm -f $lock
+    as_root service postgresql start
+fi
 pg() { as_root su postgres -c "psql -v ON_ERROR_STOP=1 -tAc \"$1\""; }
 [ "$(pg "SELECT 1 FROM pg_roles WHERE rolname = 'shopaid'")" = 1 ] || pg "CREATE ROLE shopaid LOGIN PASSWORD 'shopaid'"
 [ "$(pg "SELECT 1 FROM pg_database WHERE datname = 'shopaid'")" = 1 ] || pg "CREATE DATABASE shopaid OWNER shopaid"
