@@ -1,5 +1,5 @@
-# Sourced by start.sh and test.sh: installs what is missing, starts PostgreSQL, loads the
-# schema with its sample data (db/shopaid.sql) and builds the given projects.
+# Sourced by start.sh and test.sh: installs what is missing (and the Debian packages given as
+# arguments), starts PostgreSQL and loads the schema with its sample data (db/shopaid.sql).
 set -euo pipefail
 cd "$(dirname "${BASH_SOURCE[0]}")/.."
 root=$(pwd)
