@@ -126,9 +126,9 @@ Public Class CyvoLor
                 Throw New ApplicationException(strSql4Detail & " - ssp_BillCopyDetail4Print")
             End If
             Trace.Write("Detail")
-            ' An Integer compared to Nothing is compared to 0. A zero store code skips the store
-            ' lookup.
-            If Not Print_StoreCode = Nothing Then
+            ' An Integer is never Nothing, so every store code, zero included, is looked up; a store
+            ' that is not there comes back as the procedure's error text.
+            If Not IsNothing(Print_StoreCode) Then
                 GetAllStoreDetails = BillPrintHelper.GetResult4StoredProcedure("ssp_GetStoreDetails4PrintOut", Print_StoreCode)
 
 

@@ -78,6 +78,8 @@ Public Class BillPrintTests
                  Sub() Assert.Matches("^[^<]*Lines of bill SC9002 of store 2 .* not found - ssp_BillCopyDetail4Print   2$", Site.Print("Bill", 2, 9002)))
         WithBill(9003, 77, 1,
                  Sub() Assert.Matches("^[^<]*Store 77 not found - ssp_GetStoreDetails4PrintOut   2$", Site.Print("Bill", 77, 9003)))
+        WithBill(9006, 0, 1,
+                 Sub() Assert.Matches("^[^<]*Store 0 not found - ssp_GetStoreDetails4PrintOut   2$", Site.Print("Bill", 0, 9006)))
     End Sub
 
     <Theory>
