@@ -2,6 +2,7 @@ Imports DevExpress.XtraReports.UI
 Public Class CyvoLorPrint
 
     Dim RecordCount = 0
+    Dim PrintedCount = 0
     Dim productLengthPerLine As Int32 = 35
     Dim productLinesPerPage As Integer = 14
 
@@ -9,9 +10,10 @@ Public Class CyvoLorPrint
         Dim row_count As Int32 = Detail.Report.RowCount
 
         RecordCount = RecordCount + 1
+        PrintedCount = PrintedCount + 1
 
         ' The last row never sets a break, so no forced page break comes before the report footer.
-        If row_count > RecordCount Then
+        If row_count > PrintedCount Then
             If RecordCount = productLinesPerPage Then
                 ' Break after every fourteenth row and restart the count.
                 Detail.PageBreak = PageBreak.AfterBand

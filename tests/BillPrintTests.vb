@@ -69,6 +69,7 @@ Public Class BillPrintTests
                      Assert.Contains(">T15<", printed(1))
                      Assert.Contains(">2 / 2<", printed(1))
                  End Sub)
+        WithBill(9005, 2, 27, Sub() Assert.Equal(2, Pages(Site.Print("Bill", 2, 9005)).Length))
     End Sub
 
     <Fact>
