@@ -331,8 +331,9 @@ Public Class CyvoLor
 
             CType(report, CyvoLorPrint).Watermark.TextDirection = DevExpress.XtraPrinting.Drawing.DirectionMode.ForwardDiagonal
             ' Scales the watermark font to the text length so longer text gets a smaller font. For
-            ' example, 10 characters give size 100. An empty text divides by 1 instead of 0.
-            CType(report, CyvoLorPrint).Watermark.Font = New System.Drawing.Font(CType(report, CyvoLorPrint).Watermark.Font.FontFamily, 1000 / IIf(CType(report, CyvoLorPrint).Watermark.Text.Length = 0, 1, CType(report, CyvoLorPrint).Watermark.Text.Length))
+            ' example, 10 characters give size 100. An empty text, or none where the option is not
+            ' set, divides by 1 instead of 0.
+            CType(report, CyvoLorPrint).Watermark.Font = New System.Drawing.Font(CType(report, CyvoLorPrint).Watermark.Font.FontFamily, 1000 / IIf(Len(CType(report, CyvoLorPrint).Watermark.Text) = 0, 1, Len(CType(report, CyvoLorPrint).Watermark.Text)))
             CType(report, CyvoLorPrint).Watermark.ForeColor = System.Drawing.Color.LightGray
             CType(report, CyvoLorPrint).Watermark.TextTransparency = 130
             CType(report, CyvoLorPrint).Watermark.ShowBehind = True

@@ -55,6 +55,14 @@ Public Class BillPrintTests
         Finally
             Site.Execute("UPDATE options SET option_value = '1' WHERE option_key = 'ShowWaterMark'")
         End Try
+        Site.Execute("DELETE FROM options WHERE option_key = 'BillHeaderMessage1'")
+        Try
+            Dim html = Site.Print("BillCopy", 2, 1021)
+            Assert.Contains(">SC1021<", html)
+            Assert.DoesNotContain("watermark", html)
+        Finally
+            Site.Execute("INSERT INTO options VALUES ('BillHeaderMessage1', 2, 'DUPLICATE')")
+        End Try
     End Sub
 
     <Fact>
