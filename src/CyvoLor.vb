@@ -316,8 +316,8 @@ Public Class CyvoLor
                 CType(report, CyvoLorPrint).lblPaymentModes.Text = sbPaymentModes.ToString
             Else
                 ' Nothing was tendered, so the trailing ", " left by the last payment entry is cut
-                ' off.
-                CType(report, CyvoLorPrint).lblPaymentModes.Text = Left(sbPaymentModes.ToString, sbPaymentModes.ToString.Length - 2)
+                ' off. With no payment entries the line is empty.
+                CType(report, CyvoLorPrint).lblPaymentModes.Text = Left(sbPaymentModes.ToString, Math.Max(sbPaymentModes.ToString.Length - 2, 0))
             End If
             ' A bill copy always gets BillHeaderMessage1 as its watermark. A cancelled bill gets
             ' one only when the ShowWaterMark option equals 1.
