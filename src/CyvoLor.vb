@@ -199,21 +199,21 @@ Public Class CyvoLor
 
             report = New CyvoLorPrint
 
-            CType(report, CyvoLorPrint).lblStore.Text = sbStoreAddress.ToString
-            CType(report, CyvoLorPrint).lblCustomer.Text = BillHeaderNode.Attributes("CustomerName").Value
+            report.lblStore.Text = sbStoreAddress.ToString
+            report.lblCustomer.Text = BillHeaderNode.Attributes("CustomerName").Value
             ' Series and number are joined with no separator. For example, "A" and 123 give
             ' "A123".
-            CType(report, CyvoLorPrint).lblInvoiceNo.Text = Print_TransactionSeries & Print_TransactionNumber.ToString
+            report.lblInvoiceNo.Text = Print_TransactionSeries & Print_TransactionNumber.ToString
             ' Falls back to SalesManDetails with its label prefix removed when SalesmanName is
             ' empty.
             If BillHeaderNode.Attributes("SalesmanName").Value = "" Then
-                CType(report, CyvoLorPrint).lblSalesman.Text = BillHeaderNode.Attributes("SalesManDetails").Value.Replace("Salesman Details : ", "")
+                report.lblSalesman.Text = BillHeaderNode.Attributes("SalesManDetails").Value.Replace("Salesman Details : ", "")
             Else
-                CType(report, CyvoLorPrint).lblSalesman.Text = BillHeaderNode.Attributes("SalesmanName").Value
+                report.lblSalesman.Text = BillHeaderNode.Attributes("SalesmanName").Value
             End If
 
 
-            CType(report, CyvoLorPrint).lblBillTime.Text = BillHeaderNode.Attributes("BillDate").Value & " " & BillHeaderNode.Attributes("BillTime").Value
+            report.lblBillTime.Text = BillHeaderNode.Attributes("BillDate").Value & " " & BillHeaderNode.Attributes("BillTime").Value
 
             dblTmp = 0
 
@@ -253,37 +253,37 @@ Public Class CyvoLor
                 dsDetails.Tables(0).Rows.Add(AddNewRow)
             End If
 
-            CType(report, CyvoLorPrint).DataSource = dsDetails
-            CType(report, CyvoLorPrint).DataMember = "Product"
+            report.DataSource = dsDetails
+            report.DataMember = "Product"
 
-            CType(report, CyvoLorPrint).cellItemCode.DataBindings.Add("Text", dsDetails, "Product.AlternateProductCodes")
-            CType(report, CyvoLorPrint).cellDescription.DataBindings.Add("Text", dsDetails, "Product.ProductName")
-            CType(report, CyvoLorPrint).cellSerialNo.DataBindings.Add("Text", dsDetails, "Product.BatchDescription", Precision)
-            CType(report, CyvoLorPrint).cellQty.DataBindings.Add("Text", dsDetails, "Product.Quantity")
-            CType(report, CyvoLorPrint).cellUnitPrice.DataBindings.Add("Text", dsDetails, "Product.Price", Precision)
-            CType(report, CyvoLorPrint).cellDisPer.DataBindings.Add("Text", dsDetails, "Product.PDiscountPer", Precision)
-            CType(report, CyvoLorPrint).cellNetPrice.DataBindings.Add("Text", dsDetails, "Product.TransactionAmount", Precision)
+            report.cellItemCode.DataBindings.Add("Text", dsDetails, "Product.AlternateProductCodes")
+            report.cellDescription.DataBindings.Add("Text", dsDetails, "Product.ProductName")
+            report.cellSerialNo.DataBindings.Add("Text", dsDetails, "Product.BatchDescription", Precision)
+            report.cellQty.DataBindings.Add("Text", dsDetails, "Product.Quantity")
+            report.cellUnitPrice.DataBindings.Add("Text", dsDetails, "Product.Price", Precision)
+            report.cellDisPer.DataBindings.Add("Text", dsDetails, "Product.PDiscountPer", Precision)
+            report.cellNetPrice.DataBindings.Add("Text", dsDetails, "Product.TransactionAmount", Precision)
 
 
-            CType(report, CyvoLorPrint).lblCurrency.Text = ln.Attributes("ShortDescription").Value
+            report.lblCurrency.Text = ln.Attributes("ShortDescription").Value
 
-            CType(report, CyvoLorPrint).lblTotalAmt.Text = BillHeaderNode.Attributes("BillAmount").Value
+            report.lblTotalAmt.Text = BillHeaderNode.Attributes("BillAmount").Value
 
-            CType(report, CyvoLorPrint).lblFooter1.Text = Helper.GetOptionValue4ParamKey("BillHeaderFooter1", Print_StoreCode, connection, Nothing)
-            CType(report, CyvoLorPrint).lblFooter2.Text = Helper.GetOptionValue4ParamKey("BillHeaderFooter2", Print_StoreCode, connection, Nothing)
+            report.lblFooter1.Text = Helper.GetOptionValue4ParamKey("BillHeaderFooter1", Print_StoreCode, connection, Nothing)
+            report.lblFooter2.Text = Helper.GetOptionValue4ParamKey("BillHeaderFooter2", Print_StoreCode, connection, Nothing)
             ' Empty footers are hidden rather than printed blank.
-            If CType(report, CyvoLorPrint).lblFooter1.Text = "" Then
-                CType(report, CyvoLorPrint).lblFooter1.Visible = False
+            If report.lblFooter1.Text = "" Then
+                report.lblFooter1.Visible = False
             End If
-            If CType(report, CyvoLorPrint).lblFooter2.Text = "" Then
-                CType(report, CyvoLorPrint).lblFooter2.Visible = False
+            If report.lblFooter2.Text = "" Then
+                report.lblFooter2.Visible = False
             End If
             ' A store-specific terms file takes priority over the shared Terms.rtf. If neither
             ' exists, the terms label is left as designed.
             If File.Exists(System.Web.HttpContext.Current.Server.MapPath("/shopaid/billpages/bills/Terms/" & Print_StoreCode & ".rtf")) Then
-                CType(report, CyvoLorPrint).lblTerms.LoadFile(System.Web.HttpContext.Current.Server.MapPath("/shopaid/billpages/bills/Terms/" & Print_StoreCode & ".rtf"))
+                report.lblTerms.LoadFile(System.Web.HttpContext.Current.Server.MapPath("/shopaid/billpages/bills/Terms/" & Print_StoreCode & ".rtf"))
             ElseIf File.Exists(System.Web.HttpContext.Current.Server.MapPath("/shopaid/billpages/bills/Terms/" & "Terms.rtf")) Then
-                CType(report, CyvoLorPrint).lblTerms.LoadFile(System.Web.HttpContext.Current.Server.MapPath("/shopaid/billpages/bills/Terms/" & "Terms.rtf"))
+                report.lblTerms.LoadFile(System.Web.HttpContext.Current.Server.MapPath("/shopaid/billpages/bills/Terms/" & "Terms.rtf"))
             End If
 
             Dim sbPaymentModes As New StringBuilder
@@ -313,31 +313,31 @@ Public Class CyvoLor
             If Not CDbl(BillHeaderNode.Attributes("AmountTendered").Value) = 0 Then
                 sbPaymentModes.Append("Amount Received : " & BillHeaderNode.Attributes("AmountTendered").Value & ", ")
                 sbPaymentModes.Append("Balance : " & BillHeaderNode.Attributes("BalancePaid").Value)
-                CType(report, CyvoLorPrint).lblPaymentModes.Text = sbPaymentModes.ToString
+                report.lblPaymentModes.Text = sbPaymentModes.ToString
             Else
                 ' Nothing was tendered, so the trailing ", " left by the last payment entry is cut
                 ' off. With no payment entries the line is empty.
-                CType(report, CyvoLorPrint).lblPaymentModes.Text = Left(sbPaymentModes.ToString, Math.Max(sbPaymentModes.ToString.Length - 2, 0))
+                report.lblPaymentModes.Text = Left(sbPaymentModes.ToString, Math.Max(sbPaymentModes.ToString.Length - 2, 0))
             End If
             ' A bill copy always gets BillHeaderMessage1 as its watermark. A cancelled bill gets
             ' one only when the ShowWaterMark option equals 1.
             If Print_Type = "BillCopy" Then
-                CType(report, CyvoLorPrint).Watermark.Text = Helper.GetOptionValue4ParamKey("BillHeaderMessage1", Print_StoreCode, connection, Nothing)
+                report.Watermark.Text = Helper.GetOptionValue4ParamKey("BillHeaderMessage1", Print_StoreCode, connection, Nothing)
             ElseIf Print_Type = "BillCancel" AndAlso Helper.GetOptionValue4ParamKey("ShowWaterMark", Print_StoreCode, connection, Nothing) = 1 Then
-                CType(report, CyvoLorPrint).Watermark.Text = Helper.GetOptionValue4ParamKey("WaterMarkText", Print_StoreCode, connection, Nothing)
+                report.Watermark.Text = Helper.GetOptionValue4ParamKey("WaterMarkText", Print_StoreCode, connection, Nothing)
             Else
-                CType(report, CyvoLorPrint).Watermark.Text = ""
+                report.Watermark.Text = ""
             End If
 
-            CType(report, CyvoLorPrint).Watermark.TextDirection = DevExpress.XtraPrinting.Drawing.DirectionMode.ForwardDiagonal
+            report.Watermark.TextDirection = DevExpress.XtraPrinting.Drawing.DirectionMode.ForwardDiagonal
             ' Scales the watermark font to the text length so longer text gets a smaller font. For
             ' example, 10 characters give size 100. An empty text, or none where the option is not
             ' set, divides by 1 instead of 0.
-            CType(report, CyvoLorPrint).Watermark.Font = New System.Drawing.Font(CType(report, CyvoLorPrint).Watermark.Font.FontFamily, 1000 / IIf(Len(CType(report, CyvoLorPrint).Watermark.Text) = 0, 1, Len(CType(report, CyvoLorPrint).Watermark.Text)))
-            CType(report, CyvoLorPrint).Watermark.ForeColor = System.Drawing.Color.LightGray
-            CType(report, CyvoLorPrint).Watermark.TextTransparency = 130
-            CType(report, CyvoLorPrint).Watermark.ShowBehind = True
-            CType(report, CyvoLorPrint).Watermark.PageRange = ""
+            report.Watermark.Font = New System.Drawing.Font(report.Watermark.Font.FontFamily, 1000 / IIf(Len(report.Watermark.Text) = 0, 1, Len(report.Watermark.Text)))
+            report.Watermark.ForeColor = System.Drawing.Color.LightGray
+            report.Watermark.TextTransparency = 130
+            report.Watermark.ShowBehind = True
+            report.Watermark.PageRange = ""
         Catch ex As Exception
             Throw New ApplicationException(Helper.FormatErrorMessage(ex, ErrorMsgFormat.Detailed) & "   " & flag)
         Finally
