@@ -46,17 +46,17 @@ Public Class CyvoLor
     Public Function CreatePrint() As Object Implements Shopaid.Interfaces.IBillPrint.CreatePrint
         Dim drTempRow As DataRow
         Dim drTempNewRow As DataRow
-        Dim dblTmp As Double
+        Dim dblLineDiscounts As Double
         Dim AddNewRow As DataRow
-        Dim ln As XmlNode = Nothing
+        Dim StoreNode As XmlNode = Nothing
         Dim loopRowCount As Integer
-        Dim bIsDiscount As XmlNode
+        Dim PaymentNode As XmlNode
 
         Dim BillHeaderNode As XmlNode = Nothing
         Dim connection As DbConnection = Nothing
         Dim objParameters As Hashtable = Nothing
 
-        Dim GetAllStoreDetails As String = ""
+        Dim strSql4Store As String = ""
         Dim flag As String = ""
 
         Dim xdHeader As XmlDocument = Nothing
@@ -64,7 +64,7 @@ Public Class CyvoLor
         Dim xdStores As XmlDocument = Nothing
         Dim strSql4Header As String
         Dim strSql4Detail As String
-        Dim strSql4Structure As String = ""
+        Dim strSql4Payment As String = ""
         Dim dsDetails As DataSet = Nothing
         Dim SR As StringReader = Nothing
         Dim xdPayment As XmlDocument = Nothing
@@ -76,7 +76,7 @@ Public Class CyvoLor
         Dim intBreakRowCount As Integer = 14
         Dim intMaxRowCount As Integer = 35
 
-        GetAllStoreDetails = ""
+        strSql4Store = ""
         strSql4Header = ""
         strSql4Detail = ""
         Precision = ""
@@ -100,7 +100,7 @@ Public Class CyvoLor
 
             strSql4Header = BillPrintHelper.GetBillCopyHeader4Print(connection, objParameters, 2)
             strSql4Detail = BillPrintHelper.GetBillCopyDetail4Print(connection, objParameters, 2)
-            strSql4Structure = BillPrintHelper.GetBillCopyPaymentXML(connection, objParameters, 2)
+            strSql4Payment = BillPrintHelper.GetBillCopyPaymentXML(connection, objParameters, 2)
 
             Precision = Helper.GetPrecision4Reports()
 
@@ -129,17 +129,17 @@ Public Class CyvoLor
             ' An Integer is never Nothing, so every store code, zero included, is looked up; a store
             ' that is not there comes back as the procedure's error text.
             If Not IsNothing(Print_StoreCode) Then
-                GetAllStoreDetails = BillPrintHelper.GetResult4StoredProcedure("ssp_GetStoreDetails4PrintOut", Print_StoreCode)
+                strSql4Store = BillPrintHelper.GetResult4StoredProcedure("ssp_GetStoreDetails4PrintOut", Print_StoreCode)
 
 
-                If GetAllStoreDetails.Contains("<StoreDetails>") Then
+                If strSql4Store.Contains("<StoreDetails>") Then
 
                     xdStores = New XmlDocument
                     xdStores.XmlResolver = Nothing
-                    xdStores.LoadXml(GetAllStoreDetails)
+                    xdStores.LoadXml(strSql4Store)
 
                 Else
-                    Throw New ApplicationException(GetAllStoreDetails & " - " & "ssp_GetStoreDetails4PrintOut")
+                    Throw New ApplicationException(strSql4Store & " - " & "ssp_GetStoreDetails4PrintOut")
                 End If
 
 
@@ -147,12 +147,12 @@ Public Class CyvoLor
 
             xdPayment = New XmlDocument
             xdPayment.XmlResolver = Nothing
-            xdPayment.LoadXml(strSql4Structure)
+            xdPayment.LoadXml(strSql4Payment)
 
 
             flag = "4"
 
-            ln = xdStores.DocumentElement.SelectSingleNode("//StoreDetails/Store")
+            StoreNode = xdStores.DocumentElement.SelectSingleNode("//StoreDetails/Store")
 
             BillHeaderNode = xdHeader.DocumentElement.SelectSingleNode("//BillInfo/BillHeader")
 
@@ -171,30 +171,30 @@ Public Class CyvoLor
             flag = "6"
 
             Dim sbStoreAddress As New StringBuilder
-            sbStoreAddress.Append(ln.Attributes("StoreName").Value & vbNewLine)
-            If Not (ln.Attributes("Address1").Value = "") Then
-                sbStoreAddress.Append(ln.Attributes("Address1").Value & ",")
+            sbStoreAddress.Append(StoreNode.Attributes("StoreName").Value & vbNewLine)
+            If Not (StoreNode.Attributes("Address1").Value = "") Then
+                sbStoreAddress.Append(StoreNode.Attributes("Address1").Value & ",")
             End If
-            If Not (ln.Attributes("Address2").Value = "") Then
-                sbStoreAddress.Append(ln.Attributes("Address2").Value & "," & vbNewLine)
+            If Not (StoreNode.Attributes("Address2").Value = "") Then
+                sbStoreAddress.Append(StoreNode.Attributes("Address2").Value & "," & vbNewLine)
             End If
 
-            If Not (ln.Attributes("Address3").Value = "") Then
-                sbStoreAddress.Append(ln.Attributes("Address3").Value & vbNewLine)
+            If Not (StoreNode.Attributes("Address3").Value = "") Then
+                sbStoreAddress.Append(StoreNode.Attributes("Address3").Value & vbNewLine)
             End If
 
             ' The pincode is appended to the city only when both are present. Otherwise only the
             ' city is printed.
-            If (ln.Attributes("CityName").Value <> "") And (ln.Attributes("Pincode").Value) <> "" Then
-                sbStoreAddress.Append(ln.Attributes("CityName").Value & " - " & ln.Attributes("Pincode").Value & "." & vbNewLine)
+            If (StoreNode.Attributes("CityName").Value <> "") And (StoreNode.Attributes("Pincode").Value) <> "" Then
+                sbStoreAddress.Append(StoreNode.Attributes("CityName").Value & " - " & StoreNode.Attributes("Pincode").Value & "." & vbNewLine)
             Else
-                sbStoreAddress.Append(ln.Attributes("CityName").Value & "." & vbNewLine)
+                sbStoreAddress.Append(StoreNode.Attributes("CityName").Value & "." & vbNewLine)
             End If
-            If Not (ln.Attributes("LandLine").Value = "") Then
-                sbStoreAddress.Append("T " & ln.Attributes("LandLine").Value & vbNewLine)
+            If Not (StoreNode.Attributes("LandLine").Value = "") Then
+                sbStoreAddress.Append("T " & StoreNode.Attributes("LandLine").Value & vbNewLine)
             End If
-            If Not (ln.Attributes("Fax").Value = "") Then
-                sbStoreAddress.Append("F " & ln.Attributes("Fax").Value)
+            If Not (StoreNode.Attributes("Fax").Value = "") Then
+                sbStoreAddress.Append("F " & StoreNode.Attributes("Fax").Value)
             End If
 
             report = New CyvoLorPrint
@@ -215,15 +215,15 @@ Public Class CyvoLor
 
             report.lblBillTime.Text = BillHeaderNode.Attributes("BillDate").Value & " " & BillHeaderNode.Attributes("BillTime").Value
 
-            dblTmp = 0
+            dblLineDiscounts = 0
 
             'Modify the discount amount
-            Dim rc4loop As Integer = dsDetails.Tables(0).Rows.Count
-            ' Sums the line discounts into dblTmp for the overall-discount line. Each net amount
-            ' is recomputed as quantity * price - line discount, stored as a two-decimal string.
-            ' For example, 2 x 150 with a discount of 30 gives "270.00".
+            Dim intItemCount As Integer = dsDetails.Tables(0).Rows.Count
+            ' Sums the line discounts into dblLineDiscounts for the overall-discount line. Each net
+            ' amount is recomputed as quantity * price - line discount, stored as a two-decimal
+            ' string. For example, 2 x 150 with a discount of 30 gives "270.00".
             For Each drTempRow In dsDetails.Tables(0).Rows
-                dblTmp = dblTmp + CDbl(drTempRow("PDiscountAmt"))
+                dblLineDiscounts = dblLineDiscounts + CDbl(drTempRow("PDiscountAmt"))
                 drTempRow("TransactionAmount") = ((CDbl(drTempRow("Quantity")) * CDbl(drTempRow("Price")) - CDbl(drTempRow("PDiscountAmt")))).ToString("0.00")
             Next
 
@@ -232,16 +232,16 @@ Public Class CyvoLor
             ' padded row. The number of padding rows is 14 - (items Mod 14) - 1. For example, 20
             ' items give 20 Mod 14 = 6, so 7 rows are added and the table ends at 27 rows. With 5
             ' items, 8 rows are added. With 13 items no row is padded, so the line is added alone.
-            If intBreakRowCount > (rc4loop Mod intBreakRowCount) + 1 Then
-                For loopRowCount = 1 To intBreakRowCount - (rc4loop Mod intBreakRowCount) - 1
+            If intBreakRowCount > (intItemCount Mod intBreakRowCount) + 1 Then
+                For loopRowCount = 1 To intBreakRowCount - (intItemCount Mod intBreakRowCount) - 1
                     drTempNewRow = dsDetails.Tables(0).NewRow
-                    If loopRowCount = intBreakRowCount - (rc4loop Mod intBreakRowCount) - 1 Then
+                    If loopRowCount = intBreakRowCount - (intItemCount Mod intBreakRowCount) - 1 Then
                         drTempNewRow("BatchDescription") = "Overall Discount"
                         drTempNewRow("PDiscountPer") = CDbl(BillHeaderNode.Attributes("DiscountPercentage").Value).ToString & "%"
                         ' The header DiscountAmount includes the line discounts, so the overall
                         ' line shows only the remainder. For example, a header discount of 100
                         ' with line discounts totalling 30 prints "70.00".
-                        drTempNewRow("TransactionAmount") = (CDbl(BillHeaderNode.Attributes("DiscountAmount").Value) - dblTmp).ToString("0.00")
+                        drTempNewRow("TransactionAmount") = (CDbl(BillHeaderNode.Attributes("DiscountAmount").Value) - dblLineDiscounts).ToString("0.00")
                     End If
                     dsDetails.Tables(0).Rows.Add(drTempNewRow)
                 Next
@@ -249,7 +249,7 @@ Public Class CyvoLor
                 AddNewRow = dsDetails.Tables(0).NewRow
                 AddNewRow("BatchDescription") = "Overall Discount"
                 AddNewRow("PDiscountPer") = CDbl(BillHeaderNode.Attributes("DiscountPercentage").Value).ToString & "%"
-                AddNewRow("TransactionAmount") = (CDbl(BillHeaderNode.Attributes("DiscountAmount").Value) - dblTmp).ToString("0.00")
+                AddNewRow("TransactionAmount") = (CDbl(BillHeaderNode.Attributes("DiscountAmount").Value) - dblLineDiscounts).ToString("0.00")
                 dsDetails.Tables(0).Rows.Add(AddNewRow)
             End If
 
@@ -265,7 +265,7 @@ Public Class CyvoLor
             report.cellNetPrice.DataBindings.Add("Text", dsDetails, "Product.TransactionAmount", Precision)
 
 
-            report.lblCurrency.Text = ln.Attributes("ShortDescription").Value
+            report.lblCurrency.Text = StoreNode.Attributes("ShortDescription").Value
 
             report.lblTotalAmt.Text = BillHeaderNode.Attributes("BillAmount").Value
 
@@ -288,15 +288,15 @@ Public Class CyvoLor
 
             Dim sbPaymentModes As New StringBuilder
             Dim bZeroCrossCheck As Boolean = True
-            For Each bIsDiscount In xdPayment.DocumentElement.SelectNodes("//PaymentDetails/Payments")
+            For Each PaymentNode In xdPayment.DocumentElement.SelectNodes("//PaymentDetails/Payments")
                 ' Only payments with IsDiscount "0" are listed. Discount-type entries are left out
                 ' of the payment line.
-                If bIsDiscount.Attributes("IsDiscount").Value.ToString = "0" Then
+                If PaymentNode.Attributes("IsDiscount").Value.ToString = "0" Then
                     ' Credit card entries also show the card type and reference.
-                    If bIsDiscount.Attributes("PaymentMode").Value = "CreditCard" Then
-                        sbPaymentModes.Append(bIsDiscount.Attributes("PaymentMode").Value & "(" & bIsDiscount.Attributes("ModeType").Value & " : " & bIsDiscount.Attributes("ModeReference").Value & ") : " & bIsDiscount.Attributes("Amount").Value & ", ")
+                    If PaymentNode.Attributes("PaymentMode").Value = "CreditCard" Then
+                        sbPaymentModes.Append(PaymentNode.Attributes("PaymentMode").Value & "(" & PaymentNode.Attributes("ModeType").Value & " : " & PaymentNode.Attributes("ModeReference").Value & ") : " & PaymentNode.Attributes("Amount").Value & ", ")
                     Else
-                        sbPaymentModes.Append(bIsDiscount.Attributes("PaymentMode").Value & " : " & bIsDiscount.Attributes("Amount").Value & ", ")
+                        sbPaymentModes.Append(PaymentNode.Attributes("PaymentMode").Value & " : " & PaymentNode.Attributes("Amount").Value & ", ")
                     End If
                 End If
             Next
