@@ -7,13 +7,11 @@ Public Class CyvoLorPrint
     Dim productLinesPerPage As Integer = 14
 
     Private Sub Detail_BeforePrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles Detail.BeforePrint
-        Dim row_count As Int32 = Detail.Report.RowCount
-
         RecordCount = RecordCount + 1
         PrintedCount = PrintedCount + 1
 
         ' The last row never sets a break, so no forced page break comes before the report footer.
-        If row_count > PrintedCount Then
+        If Detail.Report.RowCount > PrintedCount Then
             If RecordCount = productLinesPerPage Then
                 ' Break after every fourteenth row and restart the count.
                 Detail.PageBreak = PageBreak.AfterBand
