@@ -13,10 +13,10 @@ if ! dpkg -s $packages >/dev/null 2>&1; then
 fi
 
 # A socket lock left by a server that is gone stops a new one when its PID is now another
-# process's, so it goes before the start.
+# process's, or a killed server's zombie, so it goes before the start.
 lock=/var/run/postgresql/.s.PGSQL.5432.lock
 if ! pg_isready -q; then
-    [ -f $lock ] && ! ps -p "$(as_root head -1 $lock)" -o comm= | grep -q postgres && as_root rm -f $lock
+    [ -f $lock ] && ! as_root readlink "/proc/$(as_root head -1 $lock)/exe" | grep -q postgres && as_root rm -f $lock
     as_root service postgresql start
 fi
 pg() { as_root su postgres -c "psql -v ON_ERROR_STOP=1 -tAc \"$1\""; }
